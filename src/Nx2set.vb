@@ -12,6 +12,8 @@ Public Class Nx2set
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 btnOpen.Enabled = False
+                btnSave.Enabled = False
+                tbxSave.Enabled = False
                 lblMelding.ForeColor = Color.Black
                 lblMelding.Text = ("wacht.....")
                 ' Repaints now so "wacht" shows before the blocking work starts.
@@ -38,7 +40,7 @@ Public Class Nx2set
                     ' Skips the 16 characters of "&lt;baseFill&gt;", leaving only the number.
                     strInvert = strVal.Substring(16)
                     ' Mirrors the fill around 100, e.g. 70.0001802246094 becomes 29.9998197753906.
-                    strInvert = "&lt;baseFill&gt;" & Math.Abs(Val(strInvert) - 100).ToString
+                    strInvert = "&lt;baseFill&gt;" & Math.Abs(Val(strInvert) - 100).ToString(Globalization.CultureInfo.InvariantCulture)
                     fileContents = fileContents.Remove(pCurrent, Len(strVal))
                     fileContents = fileContents.Insert(pCurrent, strInvert)
                     ' Restarts past the tag just written so the same fill is not inverted twice.

@@ -62,7 +62,14 @@ Public Class OpenSaveTests
 
     <Fact>
     Public Sub OpenInvertsTheMasksAndSaveWritesThem()
-        OpenSet(SetText)
+        ' Under Dutch settings, as the program's users run it, the file still gets a decimal point.
+        Dim earlier As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("nl-NL")
+        Try
+            OpenSet(SetText)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = earlier
+        End Try
         Dim saveName As String = Path.Combine(folder, "photo_INVERT.set")
         Assert.Equal(saveName, Find(Of TextBox)("tbxSave").Text)
         Assert.Equal("Gereed!  Klik op Save...", Find(Of Label)("lblMelding").Text)
