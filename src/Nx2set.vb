@@ -15,10 +15,10 @@ Public Class Nx2set
                 btnSave.Enabled = False
                 tbxSave.Enabled = False
                 lblMelding.ForeColor = Color.Black
-                lblMelding.Text = ("wacht.....")
+                lblMelding.Text = "wacht....."
                 ' Repaints now so "wacht" shows before the blocking work starts.
                 lblMelding.Refresh()
-                tbxOpen.Text = (OpenFileDialog1.FileName)
+                tbxOpen.Text = OpenFileDialog1.FileName
                 ' Replaces the 4 characters ".set", e.g. photo.set becomes photo_INVERT.set.
                 tbxSave.Text = tbxOpen.Text.Substring(0, tbxOpen.Text.Length - 4) & "_INVERT.set"
                 Using sr As StreamReader = File.OpenText(tbxOpen.Text)
