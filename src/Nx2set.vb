@@ -124,7 +124,7 @@ Public Class Nx2set
         System.Diagnostics.Process.Start("http://www.phototools.example")
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxInfo.CheckedChanged
+    Private Sub CheckBoxInfo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxInfo.CheckedChanged
         If cbxInfo.Checked Then
             Me.Height = 330
             lblInfo.Visible = True
